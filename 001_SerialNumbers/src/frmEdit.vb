@@ -30,7 +30,7 @@ Public Class frmEdit
 
     Private Sub frmEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Short = 0
-        Dim objSerials As New SerialsDB.SerialsDB(DBType.MS_Access)
+        Dim objSerials As New SerialsDB.SerialsDB(DBType.Access)
         Dim objEdit As System.Data.DataView
         'Get the Categories
         objEdit = objSerials.GetCategories
@@ -61,7 +61,7 @@ Public Class frmEdit
             Exit Sub
         Else
             Dim objEdit As System.Data.DataView
-            Dim objChanges As New SerialsDB.SerialsDB(DBType.MS_Access)
+            Dim objChanges As New SerialsDB.SerialsDB(DBType.Access)
             'Check Serial Number Key
             If mintSerialNumberKey < 1 Then
                 'Add to DB
@@ -136,7 +136,7 @@ Public Class frmEdit
             Exit Sub
         Else
             Dim objEdit As System.Data.DataView
-            Dim objChanges As New SerialsDB.SerialsDB(DBType.MS_Access)
+            Dim objChanges As New SerialsDB.SerialsDB(DBType.Access)
             'Check Serial Number Key
             If mintSerialNumberKey < 1 Then
                 'Add to DB

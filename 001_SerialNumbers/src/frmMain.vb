@@ -257,12 +257,14 @@ Public Class frmMain
 
         For intColumn = 0 To SerialData.Table.Rows.Count - 1
 
-            lsvNumbers.Items.Add(SerialData.Item(intColumn).Item("Category"))
-            lsvNumbers.Items(intColumn).SubItems.Add(SerialData.Item(intColumn).Item("App"))
-            lsvNumbers.Items(intColumn).SubItems.Add(SerialData.Item(intColumn).Item("SerialNum"))
-            ' AppID goes into a fourth subitem with no column header, so it is hidden but still
-            ' readable through SubItems(3).
-            lsvNumbers.Items(intColumn).SubItems.Add(SerialData.Item(intColumn).Item("AppID"))
+            ' The list sorts its rows, so the subitems go to the row that Add returns.
+            With lsvNumbers.Items.Add(SerialData.Item(intColumn).Item("Category"))
+                .SubItems.Add(SerialData.Item(intColumn).Item("App"))
+                .SubItems.Add(SerialData.Item(intColumn).Item("SerialNum"))
+                ' AppID goes into a fourth subitem with no column header, so it is hidden but still
+                ' readable through SubItems(3).
+                .SubItems.Add(SerialData.Item(intColumn).Item("AppID"))
+            End With
 
         Next
         ' After a refill, every action on a row stays off until the user clicks one.

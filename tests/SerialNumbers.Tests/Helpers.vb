@@ -1,0 +1,68 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+' The jobs share the working folder, the registry and the forms' thread, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Helpers
+
+    ''' <summary>
+    ''' Moves into a new working folder that holds an empty SerialNumbers.snd, as the build leaves it.
+    ''' </summary>
+    Sub UseFreshFolder(Optional ByVal WithDatabase As Boolean = True)
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(Folder)
+        If WithDatabase Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Empty.snd"), Path.Combine(Folder, "SerialNumbers.snd"))
+        Environment.CurrentDirectory = Folder
+    End Sub
+
+    ''' <summary>
+    ''' Once a form of the named type is shown (a dialog or a message box), hands it to Answer.
+    ''' </summary>
+    Sub WhenShown(ByVal TypeName As String, ByVal Answer As Action(Of Form))
+        Dim Poll As New Timer With {.Interval = 200}
+        AddHandler Poll.Tick, Sub()
+                                  For Each Shown As Form In Application.OpenForms
+                                      If Shown.GetType().Name = TypeName AndAlso Shown.Visible Then
+                                          Poll.Stop()
+                                          Answer(Shown)
+                                          Exit For
+                                      End If
+                                  Next
+                              End Sub
+        Poll.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next message box with Result and returns a list that receives its text.
+    ''' </summary>
+    Function AnswerMessage(ByVal Result As DialogResult) As List(Of String)
+        Dim Texts As New List(Of String)
+        WhenShown("MessageBoxForm", Sub(Box)
+                                        Texts.Add(CStr(Field(Box, "msgbox_text")))
+                                        Box.DialogResult = Result
+                                    End Sub)
+        Return Texts
+    End Function
+
+    ''' <summary>
+    ''' Reads a private field of a control of the Windows Forms library, declared on its type or a base type.
+    ''' </summary>
+    Function Field(ByVal Target As Object, ByVal Name As String) As Object
+        Dim Declaring As Type = Target.GetType()
+        Do While Declaring.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+            Declaring = Declaring.BaseType
+        Loop
+        Return Declaring.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target)
+    End Function
+
+    ''' <summary>
+    ''' Runs a private method of a form; an event handler gets the form as its sender.
+    ''' </summary>
+    Sub Raise(ByVal Target As Object, ByVal Name As String)
+        Dim Method As MethodInfo = Target.GetType().GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance)
+        Method.Invoke(Target, If(Method.GetParameters().Length = 0, Nothing, New Object() {Target, EventArgs.Empty}))
+    End Sub
+
+End Module
