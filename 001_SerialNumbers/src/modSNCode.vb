@@ -99,7 +99,7 @@ Friend Module modSNCode
     ''' <summary>
     ''' Seconds is stored as three characters: a length marker, the tens digit looked up in
     ''' SecondsScramble, and the units digit looked up in T, each indexed by digit plus one. For
-    ''' example, 25 gives "BME" and 115 gives "YLE".
+    ''' example, 25 gives "BMF" and 115 gives "YLF".
     ''' </summary>
     Sub SetTimer(ByVal Seconds As Short)
 
