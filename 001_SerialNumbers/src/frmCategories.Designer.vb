@@ -41,7 +41,7 @@ Partial Class frmCategories
         Me.lstCategories.Location = New System.Drawing.Point(8, 8)
         Me.lstCategories.Name = "lstCategories"
         Me.lstCategories.Size = New System.Drawing.Size(200, 160)
-        Me.lstCategories.TabIndex = 0
+        Me.lstCategories.TabIndex = 2
         '
         'lblCategory
         '
@@ -57,7 +57,7 @@ Partial Class frmCategories
         Me.txtCategory.MaxLength = 50
         Me.txtCategory.Name = "txtCategory"
         Me.txtCategory.Size = New System.Drawing.Size(160, 20)
-        Me.txtCategory.TabIndex = 2
+        Me.txtCategory.TabIndex = 0
         Me.txtCategory.Text = ""
         '
         'btnAdd

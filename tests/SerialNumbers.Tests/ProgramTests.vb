@@ -54,11 +54,17 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub SplashShowsTheCountdownAndThePurchaseLink()
+    Public Sub SplashShowsThePurchaseLinkAndCountsDownToZero()
         SetTimer(10)
-        Using Splash As New frmSplash
-            WhenShown("frmSplash", Sub(Shown) Assert.False(Splash.lblLinkToBuy.Visible))
+        Dim LinkShown As Boolean
+        Using Splash As New frmSplash, Look As New Timer With {.Interval = 1500}
+            AddHandler Look.Tick, Sub()
+                                      Look.Stop()
+                                      LinkShown = Splash.lblLinkToBuy.Visible
+                                  End Sub
+            Look.Start()
             Splash.ShowDialog()
+            Assert.True(LinkShown)
             Assert.Equal("This application will start in 0 seconds", Splash.lblTimer.Text)
         End Using
     End Sub

@@ -11,10 +11,10 @@ Public Class RuleTests
         Assert.Equal({"BMF", "25"}, {Stored(), GetTimer().ToString()})
         SetTimer(115)
         Assert.Equal({"YLF", "115"}, {Stored(), GetTimer().ToString()})
-        SetTimer(5)
-        Assert.Equal(10S, GetTimer())
         SetTimer(200)
         Assert.Equal(120S, GetTimer())
+        SetTimer(5)
+        Assert.Equal(10S, GetTimer())
     End Sub
 
     <Fact>
