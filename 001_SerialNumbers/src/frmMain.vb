@@ -257,14 +257,12 @@ Public Class frmMain
 
         For intColumn = 0 To SerialData.Table.Rows.Count - 1
 
-            ' The list sorts its rows, so the subitems go to the row that Add returns.
-            With lsvNumbers.Items.Add(SerialData.Item(intColumn).Item("Category"))
-                .SubItems.Add(SerialData.Item(intColumn).Item("App"))
-                .SubItems.Add(SerialData.Item(intColumn).Item("SerialNum"))
-                ' AppID goes into a fourth subitem with no column header, so it is hidden but still
-                ' readable through SubItems(3).
-                .SubItems.Add(SerialData.Item(intColumn).Item("AppID"))
-            End With
+            Dim itmRow As ListViewItem = lsvNumbers.Items.Add(SerialData.Item(intColumn).Item("Category"))
+            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("App"))
+            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("SerialNum"))
+            ' AppID goes into a fourth subitem with no column header, so it is hidden but still
+            ' readable through SubItems(3).
+            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("AppID"))
 
         Next
         ' After a refill, every action on a row stays off until the user clicks one.
