@@ -10,10 +10,10 @@ Friend Module Helpers
     ''' <summary>
     ''' Moves into a new working folder that holds an empty SerialNumbers.snd, as the build leaves it.
     ''' </summary>
-    Sub UseFreshFolder(Optional ByVal WithDatabase As Boolean = True)
+    Sub UseFreshFolder()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Folder)
-        If WithDatabase Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Empty.snd"), Path.Combine(Folder, "SerialNumbers.snd"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Empty.snd"), Path.Combine(Folder, "SerialNumbers.snd"))
         Environment.CurrentDirectory = Folder
     End Sub
 
