@@ -66,3 +66,34 @@ Friend Module Helpers
     End Sub
 
 End Module
+
+''' <summary>
+''' A test class that inherits this leaves the program's stored start-up option, splash wait and
+''' registration key as it found them: each is put back after the test, or deleted if it was absent.
+''' </summary>
+Public MustInherit Class KeepsStoredSettings
+    Implements IDisposable
+
+    Private Const StoredKey As String = "Software\\Galleria Computer Solutions\\Serial Numbers"
+    Private ReadOnly Found As New Dictionary(Of String, Object)
+
+    Protected Sub New()
+        Dim Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StoredKey)
+        For Each Name As String In {"Startup Data", "Startup Data 2", "Reg Key"}
+            Found(Name) = If(Key Is Nothing, Nothing, Key.GetValue(Name))
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StoredKey, True)
+        If Key Is Nothing Then Return
+        For Each Stored As KeyValuePair(Of String, Object) In Found
+            If Stored.Value Is Nothing Then
+                Key.DeleteValue(Stored.Key, False)
+            Else
+                Key.SetValue(Stored.Key, Stored.Value)
+            End If
+        Next
+    End Sub
+
+End Class

@@ -4,6 +4,7 @@ Imports SerialNumbers
 
 ' One test for each job of the program, run through its own forms on the file database.
 Public Class ProgramTests
+    Inherits KeepsStoredSettings
 
     Private ReadOnly DB As SerialsDB.SerialsDB
 

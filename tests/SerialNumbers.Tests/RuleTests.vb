@@ -3,6 +3,7 @@ Imports SerialNumbers
 
 ' The rules the jobs rest on: the splash's stored wait and the registration key check.
 Public Class RuleTests
+    Inherits KeepsStoredSettings
 
     <Fact>
     Public Sub WaitIsStoredScrambledAndKeptBetween10And120Seconds()
