@@ -3,7 +3,7 @@ Public Class frmCategories
 
     ''' <summary>
     ''' Holds category IDs in the same order as the items in lstCategories, so SelectedIndex maps
-    ''' straight to a CatID. It has only 50 slots, indexes 0 to 49.
+    ''' straight to a CatID. FillCategories sizes it to the categories it loads.
     ''' </summary>
     Private intCategories As Array = Array.CreateInstance(GetType(Short), 50)
 
@@ -27,6 +27,7 @@ Public Class frmCategories
 
         lstCategories.Items.Clear()
         objDV = objCat.GetCategories()
+        intCategories = Array.CreateInstance(GetType(Short), objDV.Table.Rows.Count)
 
         For intCat = 0 To objDV.Table.Rows.Count - 1
             lstCategories.Items.Add(objDV.Item(intCat).Item("Category"))

@@ -11,7 +11,7 @@ Public Class frmEdit
     Dim mintSerialNumberKey As Short
     ''' <summary>
     ''' Holds category IDs in the same order as the items in cboCategories, so SelectedIndex maps
-    ''' straight to a CatID. It has only 50 slots, indexes 0 to 49.
+    ''' straight to a CatID. The load sizes it to the categories it reads.
     ''' </summary>
     Dim intCategories As System.Array = System.Array.CreateInstance(GetType(Short), 50)
     Public Sub New()
@@ -34,6 +34,7 @@ Public Class frmEdit
         Dim objEdit As System.Data.DataView
         'Get the Categories
         objEdit = objSerials.GetCategories
+        intCategories = System.Array.CreateInstance(GetType(Short), objEdit.Table.Rows.Count)
         'Load up the Combo Box with categories and their linked ID
         'so we can find the application and serial number
         For i = 0 To objEdit.Table.Rows.Count - 1 Step 1
@@ -145,8 +146,9 @@ Public Class frmEdit
                 'Edit Serial Number
                 objChanges.Modify(CType(mintSerialNumberKey, Integer), txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
             End If
-            'flush form
-            cboCategories.SelectedText = ""
+            'flush form; what is saved next is a new record
+            mintSerialNumberKey = 0
+            cboCategories.SelectedIndex = -1
             txtApplication.Text = ""
             txtSerialNumber.Text = ""
             cboCategories.Focus()

@@ -7,8 +7,7 @@ Public Class frmMain
 
     ''' <summary>
     ''' Maps each combo index to its CatID. Slot 0 belongs to "&lt; ALL &gt;" and holds 0, so
-    ''' category N sits at N+1. Only 50 slots exist, so more than 49 categories would overflow in
-    ''' FillCategories.
+    ''' category N sits at N+1. FillCategories sizes it to the categories it loads.
     ''' </summary>
     Private intCategories As Array = Array.CreateInstance(GetType(Short), 50)
     ''' <summary>
@@ -98,7 +97,8 @@ Public Class frmMain
         dlgBackup.Title = "Serial Numbers Backup Data"
         Dim o As IO.File
 
-        If dlgBackup.ShowDialog = Windows.Forms.DialogResult.OK Then
+        ' Picking the database itself as the target leaves it as it is.
+        If dlgBackup.ShowDialog = Windows.Forms.DialogResult.OK AndAlso String.Compare(IO.Path.GetFullPath(dlgBackup.FileName), IO.Path.GetFullPath("serialnumbers.snd"), True) <> 0 Then
             Dim strName As String = dlgBackup.FileName
 
             ' File.Copy without overwrite throws if the target exists, so an old file is deleted
@@ -122,9 +122,9 @@ Public Class frmMain
 
         dlgBackup.Title = "Serial Numbers Restore Data"
         ' The restore reuses the save dialog, and the file picked here is the source, which is
-        ' expected to exist.
+        ' expected to exist. Picking the database itself leaves it as it is.
         dlgBackup.OverwritePrompt = False
-        If dlgBackup.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If dlgBackup.ShowDialog = Windows.Forms.DialogResult.OK AndAlso String.Compare(IO.Path.GetFullPath(dlgBackup.FileName), IO.Path.GetFullPath("SerialNumbers.snd"), True) <> 0 Then
             Dim strName As String = dlgBackup.FileName, strDestname As String
 
             strDestname = "SerialNumbers.snd"
@@ -228,6 +228,7 @@ Public Class frmMain
 
         'always add the all category first!
         cboCategories.Items.Add("< ALL >")
+        intCategories = Array.CreateInstance(GetType(Short), objDV.Table.Rows.Count + 1)
         intCategories(0) = 0
 
         For intCat = 0 To objDV.Table.Rows.Count - 1
@@ -321,6 +322,7 @@ Public Class frmMain
             ' Err carries the details of the exception caught here.
             LogError(Err.Number, Err.Source, Err.Description, "Loading Form")
             Me.Close()
+            Exit Sub
 
         End Try
 
@@ -330,7 +332,7 @@ Public Class frmMain
         If intCatToSelect <> -1 Then
             Dim intEach As Short
 
-            ' Unused slots hold 0, so a startup value of 0 matches "< ALL >" at index 0 first.
+            ' A startup value of 0 matches "< ALL >" at index 0.
             For intEach = 0 To UBound(intCategories, 1)
                 If intCategories(intEach) = intCatToSelect Then
                     ' Setting SelectedIndex raises SelectedIndexChanged, which loads the list.

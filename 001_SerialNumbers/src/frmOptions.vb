@@ -12,8 +12,8 @@ Public Class frmOptions
     End Sub
 
     ''' <summary>
-    ''' Maps combo index to CatID: slot 0 is "&lt; ALL &gt;" with ID 0, so there is room for 49
-    ''' categories.
+    ''' Maps combo index to CatID: slot 0 is "&lt; ALL &gt;" with ID 0. FillCategories sizes it to
+    ''' the categories it loads.
     ''' </summary>
     Private intCategories As Array = _
         System.Array.CreateInstance(GetType(Int16), 50)
@@ -60,6 +60,7 @@ Public Class frmOptions
         dt = db.GetCategories
         cboCategories.Items.Add("< ALL >")
 
+        intCategories = System.Array.CreateInstance(GetType(Int16), dt.Table.Rows.Count + 1)
         intCategories(0) = 0
         For Itm = 0 To dt.Table.Rows.Count - 1
             cboCategories.Items.Add(dt(Itm)("Category"))

@@ -23,6 +23,15 @@ Public Class ProgramTests
         DB.AddNew("Doom", "ID-1993", 2)
     End Sub
 
+    ''' <summary>
+    ''' Adds "Spare 01" to "Spare 50" (CatIDs 3 to 52 after AddOfficeAndGames), so that the category combos hold more than 50 items.
+    ''' </summary>
+    Private Sub AddFiftyCategories()
+        For Number As Integer = 1 To 50
+            DB.AddNewCategory("Spare " & Number.ToString("00"))
+        Next
+    End Sub
+
     Private Function Rows(ByVal Main As frmMain) As List(Of String)
         Dim Listed As New List(Of String)
         For Each Row As ListViewItem In Main.lsvNumbers.Items
@@ -73,8 +82,12 @@ Public Class ProgramTests
     <Fact>
     Public Sub FilterListsOneCategory()
         AddOfficeAndGames()
+        AddFiftyCategories()
+        DB.AddNew("Solitaire", "S-50", 52)
         Using Main As frmMain = MainWithList(2)
             Assert.Equal({"Office|Word|AAA-111|1"}, Rows(Main))
+            Main.cboCategories.SelectedIndex = 52
+            Assert.Equal({"Spare 50|Solitaire|S-50|3"}, Rows(Main))
         End Using
     End Sub
 
@@ -99,6 +112,7 @@ Public Class ProgramTests
     <Fact>
     Public Sub SaveAddsAndClearsThenSaveAndCloseCloses()
         AddOfficeAndGames()
+        AddFiftyCategories()
         Using Edit As New frmEdit
             Edit.Show()
             Edit.cboCategories.SelectedIndex = 1
@@ -107,6 +121,10 @@ Public Class ProgramTests
             Edit.btnSave.PerformClick()
             Assert.True(Edit.Visible)
             Assert.Equal("", Edit.txtApplication.Text & Edit.txtSerialNumber.Text)
+            Edit.cboCategories.SelectedIndex = 51
+            Edit.txtApplication.Text = "Solitaire"
+            Edit.txtSerialNumber.Text = "S-50"
+            Edit.btnSave.PerformClick()
             Edit.cboCategories.SelectedIndex = 0
             Edit.txtApplication.Text = "Quake"
             Edit.txtSerialNumber.Text = "Q-2"
@@ -115,6 +133,7 @@ Public Class ProgramTests
         End Using
         Assert.Equal("XL-1", DB.SearchFor("Excel").Item(0)("SerialNum"))
         Assert.Equal("Games", DB.SearchFor("Quake").Item(0)("Category"))
+        Assert.Equal("Spare 50", DB.SearchFor("Solitaire").Item(0)("Category"))
     End Sub
 
     <Fact>
@@ -145,6 +164,15 @@ Public Class ProgramTests
             Main.mnuEditSN.PerformClick()
             Assert.Equal("Office|Word|BBB-222|1", Rows(Main)(1))
         End Using
+        Using Edit As New frmEdit(1)
+            Edit.Show()
+            Edit.btnSave.PerformClick()
+            Edit.cboCategories.SelectedIndex = 1
+            Edit.txtApplication.Text = "Excel"
+            Edit.txtSerialNumber.Text = "XL-1"
+            Edit.btnSave.PerformClick()
+        End Using
+        Assert.Equal({"Word", "Excel"}, {DB.GetApp(1)(0)("App"), DB.SearchFor("Excel")(0)("App")})
     End Sub
 
     <Fact>
@@ -194,6 +222,12 @@ Public Class ProgramTests
             Categories.lstCategories.SelectedIndex = 0
             Categories.btnDelete.PerformClick()
             Assert.Equal({"Work"}, Categories.lstCategories.Items.Cast(Of String))
+            AddFiftyCategories()
+            Categories.txtCategory.Text = "Tools"
+            Categories.btnAdd.PerformClick()
+            Categories.lstCategories.SelectedIndex = 50
+            Categories.btnDelete.PerformClick()
+            Assert.Equal({"Spare 50", "Work"}, Categories.lstCategories.Items.Cast(Of String).Skip(49))
         End Using
     End Sub
 
@@ -222,12 +256,21 @@ Public Class ProgramTests
             Main.mnuRestore.PerformClick()
             Assert.Equal(2, Main.lsvNumbers.Items.Count)
             Assert.Equal(3, Main.cboCategories.Items.Count)
+
+            Dim Live As String = Path.Combine(Environment.CurrentDirectory, "SerialNumbers.snd")
+            AnswerMessage(DialogResult.Yes)
+            PickFile(Main, Live)
+            Main.mnuRestore.PerformClick()
+            PickFile(Main, Live)
+            Main.mnuBackup.PerformClick()
+            Assert.Equal(File.ReadAllBytes(Backup), File.ReadAllBytes(Live))
         End Using
     End Sub
 
     <Fact>
     Public Sub OptionsKeepTheStartupCategory()
         AddOfficeAndGames()
+        AddFiftyCategories()
         saveStartupData(-1)
         Using Options As New frmOptions
             Options.Show()
@@ -236,6 +279,11 @@ Public Class ProgramTests
             Options.btnOK.PerformClick()
         End Using
         Assert.Equal(1, GetStartupOption())
+        saveStartupData(52)
+        Using Options As New frmOptions
+            Options.Show()
+            Assert.Equal("Spare 50", Options.cboCategories.SelectedItem)
+        End Using
     End Sub
 
     <Fact>
