@@ -306,6 +306,10 @@ Public Class SerialsDB
 		Catch exc
 			LogError(Err.Number.ToString, Err.Source.ToString, Err.Description.ToString, "RUNSQL")
 			Err.Raise(Err.Number, Err.Source, Err.Description)
+		Finally
+			' A failed statement skips the Close calls above.
+			If Not mcnnSerials Is Nothing Then mcnnSerials.Close()
+			If Not mcnnSerialsA Is Nothing Then mcnnSerialsA.Close()
 		End Try
 	End Sub
 
