@@ -61,7 +61,6 @@ Public Class frmEdit
         If Not ValidateData() Then
             Exit Sub
         Else
-            Dim objEdit As System.Data.DataView
             Dim objChanges As New SerialsDB.SerialsDB(DBType.Access)
             'Check Serial Number Key
             If mintSerialNumberKey < 1 Then
@@ -69,7 +68,7 @@ Public Class frmEdit
                 objChanges.AddNew(txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
             Else
                 'Edit Serial Number
-                objChanges.Modify(CType(mintSerialNumberKey, Integer), txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
+                objChanges.Modify(mintSerialNumberKey, txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
             End If
             ' Reached only after the add or modify call, so the dialog closes only when the data
             ' was valid.
@@ -136,7 +135,6 @@ Public Class frmEdit
         If Not ValidateData() Then
             Exit Sub
         Else
-            Dim objEdit As System.Data.DataView
             Dim objChanges As New SerialsDB.SerialsDB(DBType.Access)
             'Check Serial Number Key
             If mintSerialNumberKey < 1 Then
@@ -144,7 +142,7 @@ Public Class frmEdit
                 objChanges.AddNew(txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
             Else
                 'Edit Serial Number
-                objChanges.Modify(CType(mintSerialNumberKey, Integer), txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
+                objChanges.Modify(mintSerialNumberKey, txtApplication.Text, txtSerialNumber.Text, intCategories(cboCategories.SelectedIndex))
             End If
             'flush form; what is saved next is a new record
             mintSerialNumberKey = 0

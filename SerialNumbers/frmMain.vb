@@ -95,8 +95,6 @@ Public Class frmMain
     Private Sub mnuBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBackup.Click
 
         dlgBackup.Title = "Serial Numbers Backup Data"
-        Dim o As IO.File
-
         ' Picking the database itself as the target leaves it as it is.
         If dlgBackup.ShowDialog = Windows.Forms.DialogResult.OK AndAlso String.Compare(IO.Path.GetFullPath(dlgBackup.FileName), IO.Path.GetFullPath("serialnumbers.snd"), True) <> 0 Then
             Dim strName As String = dlgBackup.FileName
@@ -113,8 +111,6 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRestore.Click
-
-        Dim o As IO.File
 
         If MsgBox("You are about to restore your data, are you sure you want to overwrite your existing data?", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "Data Restore") = MsgBoxResult.No Then
             Exit Sub

@@ -78,14 +78,12 @@ Friend Module modSNCode
 
         Dim reg As Microsoft.Win32.RegistryKey
         Dim strRegKey As String
-        Dim StartupOption As Integer
         strRegKey = "Software\\Galleria Computer Solutions\\Serial Numbers"
         reg = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(strRegKey, True)
 
         If reg Is Nothing Then
             reg = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(strRegKey)
         End If
-        StartupOption = 0
         If Not reg Is Nothing Then
 
             reg.SetValue("Startup Data", Key)

@@ -148,7 +148,6 @@ Public Class SerialsDB
 	Public Sub Modify(ByVal ApplicationID As Integer, ByVal Application As String, ByVal Serial As String, ByVal Category As Short)
 		' Modify the spefified application
 		Dim sql As String
-		sql = ""
 		sql = "UPDATE SerialNums SET App = '" & Application.Replace("'", "''") & _
 				 "', SerialNum = '" & Serial.Replace("'", "''") & _
 				 "', CatID = " & Category.ToString & _
@@ -163,7 +162,6 @@ Public Class SerialsDB
 	Public Sub ModifyCategory(ByVal CategoryID As Integer, ByVal Category As String)
 		' modify the specified category - change name
 		Dim sql As String
-		sql = ""
 		sql = "UPDATE Categories SET Category = '" & Category.Replace("'", "''") & "' " & _
 				"WHERE CatID = " & CategoryID.ToString
 		Try
