@@ -239,7 +239,7 @@ Public Class frmMain
 
     Private Sub FillList(ByVal SerialData As DataView)
 
-        Dim intColumn As Integer = 0
+        Dim intRow As Integer = 0
 
         lsvNumbers.Items.Clear()
 
@@ -252,14 +252,14 @@ Public Class frmMain
             mblnRecordsExist = True
         End If
 
-        For intColumn = 0 To SerialData.Table.Rows.Count - 1
+        For intRow = 0 To SerialData.Table.Rows.Count - 1
 
-            Dim itmRow As ListViewItem = lsvNumbers.Items.Add(SerialData.Item(intColumn).Item("Category"))
-            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("App"))
-            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("SerialNum"))
+            Dim itmRow As ListViewItem = lsvNumbers.Items.Add(SerialData.Item(intRow).Item("Category"))
+            itmRow.SubItems.Add(SerialData.Item(intRow).Item("App"))
+            itmRow.SubItems.Add(SerialData.Item(intRow).Item("SerialNum"))
             ' AppID goes into a fourth subitem with no column header, so it is hidden but still
             ' readable through SubItems(3).
-            itmRow.SubItems.Add(SerialData.Item(intColumn).Item("AppID"))
+            itmRow.SubItems.Add(SerialData.Item(intRow).Item("AppID"))
 
         Next
         ' After a refill, every action on a row stays off until the user clicks one.
@@ -303,7 +303,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim frm As New frmSplash
         Dim intCatToSelect As Short
 

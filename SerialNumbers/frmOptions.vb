@@ -20,22 +20,22 @@ Public Class frmOptions
     Private bDirty As Boolean = False
 
     Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Idx As Int16
+        Dim CatID As Int16
         Dim n As Int16
 
         Call FillCategories()
 
         ' -1 means start with no data; any other value is a stored CatID.
-        Idx = GetStartupOption
+        CatID = GetStartupOption
 
-        If (Idx = -1) Then
+        If (CatID = -1) Then
             rdOpt.Checked = True
         Else
             rdOpt2.Checked = True
 
             ' If no category matches, the combo stays on "< ALL >" as set by FillCategories.
             For n = 0 To UBound(intCategories)
-                If (intCategories(n) = Idx) Then
+                If (intCategories(n) = CatID) Then
                     cboCategories.SelectedIndex = n
                     cboCategories.Refresh()
                     Exit For
@@ -51,20 +51,20 @@ Public Class frmOptions
     End Sub
 
     Private Sub FillCategories()
-        Dim dt As DataView
+        Dim dv As DataView
         Dim Itm As Int16 = 0
 
         cboCategories.Items.Clear()
         Dim db As New SerialsDB.SerialsDB(SerialsDB.SerialsDB.DBType.Access)
 
-        dt = db.GetCategories
+        dv = db.GetCategories
         cboCategories.Items.Add("< ALL >")
 
-        intCategories = System.Array.CreateInstance(GetType(Int16), dt.Table.Rows.Count + 1)
+        intCategories = System.Array.CreateInstance(GetType(Int16), dv.Table.Rows.Count + 1)
         intCategories(0) = 0
-        For Itm = 0 To dt.Table.Rows.Count - 1
-            cboCategories.Items.Add(dt(Itm)("Category"))
-            intCategories(Itm + 1) = dt(Itm)("CatID")
+        For Itm = 0 To dv.Table.Rows.Count - 1
+            cboCategories.Items.Add(dv(Itm)("Category"))
+            intCategories(Itm + 1) = dv(Itm)("CatID")
         Next Itm
 
         cboCategories.SelectedText = "< ALL >"
@@ -87,7 +87,7 @@ Public Class frmOptions
         btnApply.Enabled = bDirty
     End Sub
 
-    Private Sub SetIt()
+    Private Sub ApplyOptions()
         If rdOpt.Checked = True Then
             saveStartupData(-1)
         Else
@@ -105,11 +105,11 @@ Public Class frmOptions
     End Sub
 
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
-        Call SetIt()
+        Call ApplyOptions()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Call SetIt()
+        Call ApplyOptions()
         Me.Close()
     End Sub
 
