@@ -5,7 +5,7 @@ Public Class frmCategories
     ''' Holds category IDs in the same order as the items in lstCategories, so SelectedIndex maps
     ''' straight to a CatID. FillCategories sizes it to the categories it loads.
     ''' </summary>
-    Private intCategories As Array = Array.CreateInstance(GetType(Short), 50)
+    Private intCategories As Array
 
     Public Sub New()
         MyBase.New()
